@@ -87,6 +87,7 @@ Partial Public Class frmExample
         Me.Display.Location = New System.Drawing.Point(8, 76)
         Me.Display.Name = "Display"
         Me.Display.OcxState = CType(resources.GetObject("Display.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.Display.Image = Me.ImageBuffer
         Me.Display.Size = New System.Drawing.Size(273, 273)
         Me.Display.TabIndex = 1
         '
@@ -96,6 +97,9 @@ Partial Public Class frmExample
         Me.ImageBuffer.Location = New System.Drawing.Point(288, 112)
         Me.ImageBuffer.Name = "ImageBuffer"
         Me.ImageBuffer.OcxState = CType(resources.GetObject("ImageBuffer.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.ImageBuffer.SizeX = 512
+        Me.ImageBuffer.SizeY = 256
+        Me.ImageBuffer.NumberOfBands = 3
         Me.ImageBuffer.Size = New System.Drawing.Size(32, 32)
         Me.ImageBuffer.TabIndex = 2
         Me.ImageBuffer.Visible = False
@@ -106,6 +110,10 @@ Partial Public Class frmExample
         Me.GreenBandGraphic.Location = New System.Drawing.Point(320, 240)
         Me.GreenBandGraphic.Name = "GreenBandGraphic"
         Me.GreenBandGraphic.OcxState = CType(resources.GetObject("GreenBandGraphic.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.GreenBandGraphic.Image = Me.GreenBandSubImage
+        Me.GreenBandGraphic.ForegroundColor = 255
+        Me.GreenBandGraphic.PositionX = 96
+        Me.GreenBandGraphic.PositionY = 112
         Me.GreenBandGraphic.Size = New System.Drawing.Size(32, 32)
         Me.GreenBandGraphic.TabIndex = 3
         Me.GreenBandGraphic.Visible = False
@@ -116,6 +124,10 @@ Partial Public Class frmExample
         Me.RedBandGraphic.Location = New System.Drawing.Point(288, 240)
         Me.RedBandGraphic.Name = "RedBandGraphic"
         Me.RedBandGraphic.OcxState = CType(resources.GetObject("RedBandGraphic.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.RedBandGraphic.Image = Me.RedBandSubImage
+        Me.RedBandGraphic.ForegroundColor = 255
+        Me.RedBandGraphic.PositionX = 16
+        Me.RedBandGraphic.PositionY = 24
         Me.RedBandGraphic.Size = New System.Drawing.Size(32, 32)
         Me.RedBandGraphic.TabIndex = 4
         Me.RedBandGraphic.Visible = False
@@ -151,6 +163,11 @@ Partial Public Class frmExample
         Me.LeftSubImage.Location = New System.Drawing.Point(320, 112)
         Me.LeftSubImage.Name = "LeftSubImage"
         Me.LeftSubImage.OcxState = CType(resources.GetObject("LeftSubImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.LeftSubImage.ParentImage = Me.ImageBuffer
+        Me.LeftSubImage.OffsetX = 0
+        Me.LeftSubImage.OffsetY = 0
+        Me.LeftSubImage.SizeX = 256
+        Me.LeftSubImage.SizeY = 256
         Me.LeftSubImage.Size = New System.Drawing.Size(32, 32)
         Me.LeftSubImage.TabIndex = 9
         Me.LeftSubImage.Visible = False
@@ -161,6 +178,11 @@ Partial Public Class frmExample
         Me.RightSubImage.Location = New System.Drawing.Point(288, 144)
         Me.RightSubImage.Name = "RightSubImage"
         Me.RightSubImage.OcxState = CType(resources.GetObject("RightSubImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.RightSubImage.ParentImage = Me.ImageBuffer
+        Me.RightSubImage.OffsetX = 256
+        Me.RightSubImage.OffsetY = 0
+        Me.RightSubImage.SizeX = 256
+        Me.RightSubImage.SizeY = 256
         Me.RightSubImage.Size = New System.Drawing.Size(32, 32)
         Me.RightSubImage.TabIndex = 10
         Me.RightSubImage.Visible = False
@@ -181,6 +203,8 @@ Partial Public Class frmExample
         Me.RedBandSubImage.Location = New System.Drawing.Point(288, 176)
         Me.RedBandSubImage.Name = "RedBandSubImage"
         Me.RedBandSubImage.OcxState = CType(resources.GetObject("RedBandSubImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.RedBandSubImage.ParentImage = Me.LeftSubImage
+        Me.RedBandSubImage.Band = Matrox.ActiveMIL.ImBandConstants.imRed
         Me.RedBandSubImage.Size = New System.Drawing.Size(32, 32)
         Me.RedBandSubImage.TabIndex = 12
         Me.RedBandSubImage.Visible = False
@@ -191,6 +215,8 @@ Partial Public Class frmExample
         Me.GreenBandSubImage.Location = New System.Drawing.Point(320, 176)
         Me.GreenBandSubImage.Name = "GreenBandSubImage"
         Me.GreenBandSubImage.OcxState = CType(resources.GetObject("GreenBandSubImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.GreenBandSubImage.ParentImage = Me.LeftSubImage
+        Me.GreenBandSubImage.Band = Matrox.ActiveMIL.ImBandConstants.imGreen
         Me.GreenBandSubImage.Size = New System.Drawing.Size(32, 32)
         Me.GreenBandSubImage.TabIndex = 13
         Me.GreenBandSubImage.Visible = False
@@ -201,6 +227,8 @@ Partial Public Class frmExample
         Me.BlueBandSubImage.Location = New System.Drawing.Point(288, 208)
         Me.BlueBandSubImage.Name = "BlueBandSubImage"
         Me.BlueBandSubImage.OcxState = CType(resources.GetObject("BlueBandSubImage.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.BlueBandSubImage.ParentImage = Me.LeftSubImage
+        Me.BlueBandSubImage.Band = Matrox.ActiveMIL.ImBandConstants.imBlue
         Me.BlueBandSubImage.Size = New System.Drawing.Size(32, 32)
         Me.BlueBandSubImage.TabIndex = 14
         Me.BlueBandSubImage.Visible = False
@@ -231,6 +259,10 @@ Partial Public Class frmExample
         Me.BlueBandGraphic.Location = New System.Drawing.Point(288, 272)
         Me.BlueBandGraphic.Name = "BlueBandGraphic"
         Me.BlueBandGraphic.OcxState = CType(resources.GetObject("BlueBandGraphic.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.BlueBandGraphic.Image = Me.BlueBandSubImage
+        Me.BlueBandGraphic.ForegroundColor = 255
+        Me.BlueBandGraphic.PositionX = 176
+        Me.BlueBandGraphic.PositionY = 200
         Me.BlueBandGraphic.Size = New System.Drawing.Size(32, 32)
         Me.BlueBandGraphic.TabIndex = 17
         Me.BlueBandGraphic.Visible = False
