@@ -63,6 +63,9 @@ Public Class frmExample
         ' region size passed to Get and Put.
         Dim LeftData(200, 200) As Byte
 
+        ' After step 2, or after a failed load, Next ends the example.
+        If cmdNext.Tag <> 1 Then Close() : Exit Sub
+
         'Initialize the image buffer and the subimages.
         ImageFilePath = Application.ActiveMILImagesPath & IMAGE_FILE
         ImageBuffer.Load(ImageFilePath, False)
@@ -75,5 +78,6 @@ Public Class frmExample
         ' Settings to end the example
         lblComment.Text = "Its luminance was increased using color image processing.  " & vbNewLine & _
             "Click <Next> or press <Enter> to end."
+        ExampleHelpers.AdjustStepNumber(Me)
     End Sub
 End Class

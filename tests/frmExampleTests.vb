@@ -66,4 +66,43 @@ Public Class frmExampleTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StepTwoCopiesTheRedCornerIntoEveryBandOfTheRightImage()
+        Using Example As frmExample = Shown(), Picture As New Bitmap(Example.Application.ActiveMILImagesPath & "test.mim")
+            Example.cmdNext.PerformClick()
+
+            Assert.Equal("Step 2:", Example.lblStep.Text)
+            Assert.StartsWith("Its luminance was increased", Example.lblComment.Text)
+            Dim Red(200, 200) As Byte
+            For X As Integer = 0 To 200
+                For Y As Integer = 0 To 200
+                    Red(X, Y) = Picture.GetPixel(X, Y).R
+                Next
+            Next
+            For Each Band As ImBandConstants In Bands
+                Assert.Equal(Red, BandPixels(Example.RightSubImage, Band, 201, 201))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SecondNextEnds()
+        Using Example As frmExample = Shown()
+            Example.cmdNext.PerformClick()
+            Assert.False(Example.IsDisposed)
+            Example.cmdNext.PerformClick()
+            Assert.True(Example.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AfterAFailedLoadNextEnds()
+        Dim EmptyFolder As String = System.IO.Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName())).FullName & System.IO.Path.DirectorySeparatorChar
+        Using Example As frmExample = Shown(EmptyFolder)
+            Assert.True(MessageShown)
+            Example.cmdNext.PerformClick()
+            Assert.True(Example.IsDisposed)
+        End Using
+    End Sub
+
 End Class
