@@ -157,8 +157,10 @@ Namespace AxMatrox.ActiveMIL
             Return BandNumber(Band)
         End Function
 
+        Private Shared ReadOnly ColourBands() As ImBandConstants = {ImBandConstants.imRed, ImBandConstants.imGreen, ImBandConstants.imBlue}
+
         Private Shared Function BandNumber(ByVal Band As ImBandConstants) As Integer
-            Return Array.IndexOf({ImBandConstants.imRed, ImBandConstants.imGreen, ImBandConstants.imBlue}, Band)
+            Return Array.IndexOf(ColourBands, Band)
         End Function
 
         ' Copies the file in from 0, 0, clipped to the image: bands 0, 1, 2 from red, green, blue.
@@ -192,9 +194,10 @@ Namespace AxMatrox.ActiveMIL
         End Function
 
         Public Sub [Get](ByVal Data As Byte(,), ByVal Format As ImFormatConstants, ByVal Band As ImBandConstants, ByVal OffsetX As Integer, ByVal OffsetY As Integer, ByVal SizeX As Integer, ByVal SizeY As Integer)
+            Dim BandIndex As Integer = BandNumber(Band)
             For X As Integer = 0 To SizeX - 1
                 For Y As Integer = 0 To SizeY - 1
-                    Data(X, Y) = Pixel(BandNumber(Band), OffsetX + X, OffsetY + Y)
+                    Data(X, Y) = Pixel(BandIndex, OffsetX + X, OffsetY + Y)
                 Next
             Next
         End Sub
@@ -272,11 +275,12 @@ Namespace AxMatrox.ActiveMIL
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
             RaiseEvent FrameStart(Me, EventArgs.Empty)
             If mImage Is Nothing OrElse Not mImage.IsAllocated Then Return
+            Dim Bands As Integer = mImage.NumberOfBands
             Using Picture As New Bitmap(mImage.SizeX, mImage.SizeY)
                 For X As Integer = 0 To Picture.Width - 1
                     For Y As Integer = 0 To Picture.Height - 1
                         Dim Red As Byte = mImage.Pixel(0, X, Y)
-                        If mImage.NumberOfBands = 3 Then
+                        If Bands = 3 Then
                             Picture.SetPixel(X, Y, Color.FromArgb(Red, mImage.Pixel(1, X, Y), mImage.Pixel(2, X, Y)))
                         Else
                             Picture.SetPixel(X, Y, Color.FromArgb(Red, Red, Red))
