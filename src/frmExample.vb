@@ -70,8 +70,8 @@ Public Class frmExample
         ImageFilePath = Application.ActiveMILImagesPath & IMAGE_FILE
         ImageBuffer.Load(ImageFilePath, False)
         ' The 201 by 201 extent starting at 0, 0 must not exceed LeftData's bounds.
-        ImageBuffer.Get(LeftData, CType(65280, Matrox.ActiveMIL.ImFormatConstants), CType(8192, Matrox.ActiveMIL.ImBandConstants), 0, 0, 201, 201)
-        RightSubImage.Put(LeftData, CType(65280, Matrox.ActiveMIL.ImFormatConstants), CType(131072, Matrox.ActiveMIL.ImBandConstants), 0, 0, 201, 201)
+        ImageBuffer.Get(LeftData, Matrox.ActiveMIL.ImFormatConstants.imSingleBand8Bits, Matrox.ActiveMIL.ImBandConstants.imRed, 0, 0, 201, 201)
+        RightSubImage.Put(LeftData, Matrox.ActiveMIL.ImFormatConstants.imSingleBand8Bits, Matrox.ActiveMIL.ImBandConstants.imAllBands, 0, 0, 201, 201)
 
         SetDesktopLocation(100, 100)
 

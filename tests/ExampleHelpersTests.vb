@@ -9,8 +9,6 @@ Imports Xunit
 
 Public Class ExampleHelpersTests
 
-    Private Const ByteFormat As ImFormatConstants = CType(65280, ImFormatConstants)
-
     <Theory>
     <InlineData(True)>
     <InlineData(False)>
@@ -22,7 +20,7 @@ Public Class ExampleHelpersTests
             If Allocated Then
                 Buffer.Allocate()
                 Data(0, 0) = 9
-                Buffer.Put(Data, ByteFormat, ImBandConstants.imAllBands, 0, 0, 1, 1)
+                Buffer.Put(Data, ImFormatConstants.imSingleBand8Bits, ImBandConstants.imAllBands, 0, 0, 1, 1)
             End If
 
             ExampleHelpers.AdjustFormFromDigScale(Example, Digitizer, Buffer)
@@ -32,9 +30,9 @@ Public Class ExampleHelpersTests
             Assert.Equal(Allocated, Buffer.IsAllocated)
             If Allocated Then
                 ' Freed and allocated anew: the old pixel is gone and the new third band reaches 319, 239.
-                Buffer.Get(Data, ByteFormat, ImBandConstants.imRed, 0, 0, 1, 1)
+                Buffer.Get(Data, ImFormatConstants.imSingleBand8Bits, ImBandConstants.imRed, 0, 0, 1, 1)
                 Assert.Equal(0, Data(0, 0))
-                Buffer.Get(Data, ByteFormat, ImBandConstants.imBlue, 319, 239, 1, 1)
+                Buffer.Get(Data, ImFormatConstants.imSingleBand8Bits, ImBandConstants.imBlue, 319, 239, 1, 1)
             End If
         End Using
     End Sub

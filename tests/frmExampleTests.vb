@@ -35,7 +35,7 @@ Public Class frmExampleTests
     ' One band of the region at 0, 0 of an image, read as Next reads it.
     Private Shared Function BandPixels(ByVal Image As AxMImage, ByVal Band As ImBandConstants, ByVal SizeX As Integer, ByVal SizeY As Integer) As Byte(,)
         Dim Data(SizeX - 1, SizeY - 1) As Byte
-        Image.Get(Data, CType(65280, ImFormatConstants), Band, 0, 0, SizeX, SizeY)
+        Image.Get(Data, ImFormatConstants.imSingleBand8Bits, Band, 0, 0, SizeX, SizeY)
         Return Data
     End Function
 
