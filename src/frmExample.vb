@@ -36,7 +36,7 @@ Public Class frmExample
             ' of the form to fit the loaded image.
             ImageFilePath = Application.ActiveMILImagesPath & IMAGE_FILE
             LeftSubImage.Load(ImageFilePath, False)
-            ExampleHelpers.AdjustFormFromImage(Me, ImageBuffer, "", 1, 1)
+            ExampleHelpers.AdjustFormFromImage(Me, ImageBuffer)
             SetDesktopLocation(0, 0)
 
             ' Draw text overlay. 
